@@ -106,6 +106,7 @@ Public Class PocketBJ
 #End Region
 
 #Region "win declarations"
+    <StructLayout(LayoutKind.Sequential)>
     Public Class ProcessInfo
         Public hProcess, hThread As IntPtr
         Public ProcessId, ThreadId As Integer
@@ -1260,7 +1261,7 @@ Public Class PocketBJ
         Dim pi As New ProcessInfo()
         AppPath = "iexplore.exe"
 
-        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         url &= "\about.html"
         ' Opens about.html from the program's folder in iexplore.exe; if it cannot start, a text
         ' box is shown instead.
@@ -1822,7 +1823,7 @@ Public Class PocketBJ
 
         Dim colore As Color, colorescuro As Color
 
-        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         url &= "\Config.xml"
 
         Dim reader As New Xml.XmlTextReader(url)
@@ -1859,7 +1860,7 @@ Public Class PocketBJ
         Dim pi As New ProcessInfo()
         AppPath = "iexplore.exe"
 
-        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+        Dim url As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         url &= "\bjrules.html"
         If CreateProcess(AppPath, url, pi) Then
         Else

@@ -50,6 +50,66 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub HelpRulesAndAboutOpenTheirPagesInTheBrowser()
+        Dim browser = IO.Path.Combine(IO.Path.GetTempPath(), "pocketbj-browser")
+        Dim opened = IO.Path.Combine(browser, "opened")
+        IO.Directory.CreateDirectory(browser)
+        IO.File.Delete(opened)
+        Dim script = IO.Path.Combine(browser, "iexplore.exe")
+        IO.File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$1"" >> """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & script).WaitForExit()
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", browser & ":" & path)
+        Try
+            f.mnuHelpRules.PerformClick()
+            f.mnuAutore.PerformClick()
+            Dim waited = Stopwatch.StartNew()
+            Do Until IO.File.Exists(opened) AndAlso IO.File.ReadAllLines(opened).Length = 2 OrElse waited.ElapsedMilliseconds > 5000
+                Threading.Thread.Sleep(50)
+            Loop
+            Dim folder = IO.Path.GetDirectoryName(GetType(PocketBJ.PocketBJ).Assembly.Location)
+            Dim pages = IO.File.ReadAllLines(opened)
+            Assert.Contains(folder & "\bjrules.html", pages)
+            Assert.Contains(folder & "\about.html", pages)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpRulesAndAboutSayWhenTheBrowserCannotStart()
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetTempPath())
+        Try
+            Assert.Equal("Failed!" & vbLf & "System Error = 0x00000002" & vbLf & "(2)", Answer(Sub() f.mnuHelpRules.PerformClick()))
+            Assert.StartsWith("Ver. 1.0", Answer(Sub() f.mnuAutore.PerformClick()))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+    End Sub
+
+    <Theory>
+    <InlineData("<background><color>-16776961</color><darkcolor>-16777077</darkcolor></background>", "Blue", "DarkBlue")>
+    <InlineData("<background><color>blue</color></background>", "Green", "DarkGreen")>
+    Public Sub ConfigXmlColoursTheTableOrFallsBackToGreen(config As String, table As String, buttons As String)
+        Dim file = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(PocketBJ.PocketBJ).Assembly.Location), "Config.xml")
+        Dim shipped = IO.File.ReadAllText(file)
+        ' The form's reader may still hold the file open; a new file is not shared with it.
+        IO.File.Delete(file)
+        IO.File.WriteAllText(file, config)
+        Try
+            Using started As New PocketBJ.PocketBJ()
+                started.Show()
+                Assert.Equal(Color.FromName(table).ToArgb(), started.BackColor.ToArgb())
+                Assert.Equal(Color.FromName(buttons).ToArgb(), started.pnlBtn.BackColor.ToArgb())
+            End Using
+        Finally
+            IO.File.Delete(file)
+            IO.File.WriteAllText(file, shipped)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CartaDrawsAFaceOrABackOntoAPanel()
         Dim panel As New Panel
         Dim card As New Carta()
