@@ -69,7 +69,7 @@ Public Class RuleTests
         Assert.Equal(0, Vincita)
         Assert.Equal(520, TotSoldi)
 
-        GetType(PocketBJ.PocketBJ).GetField("Paga", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, 1S)
+        SetField("Paga", 1S)
         Settle(20, 0, 21)
         Assert.Equal(15, Vincita)
         Assert.Equal(525, TotSoldi)

@@ -31,6 +31,10 @@ Public MustInherit Class Table
         Return GetType(PocketBJ.PocketBJ).GetField(name, Flags).GetValue(f)
     End Function
 
+    Protected Sub SetField(name As String, value As Object)
+        GetType(PocketBJ.PocketBJ).GetField(name, Flags).SetValue(f, value)
+    End Sub
+
     Protected Function Run(name As String, ParamArray args() As Object) As Object
         Return GetType(PocketBJ.PocketBJ).GetMethod(name, Flags).Invoke(f, args)
     End Function
