@@ -934,7 +934,7 @@ Public Class PocketBJ
                     Vincita += VettPuntate(Giocatori) * 2
 
                 ElseIf MatGiocate(Giocatori, 0) > 0 Then
-                    VisualizzaRis(Giocatori, 0)
+                    VisualizzaRis(Giocatori, -1)
 
                 End If
             Next Giocatori

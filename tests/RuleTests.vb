@@ -67,6 +67,8 @@ Public Class RuleTests
 
         Settle(25, 0, 20, 23)
         Assert.Equal(0, Vincita)
+        Assert.EndsWith("-Win", f.lblBet1.Text)
+        Assert.EndsWith("-Lose", f.lblBet2.Text)
         Assert.Equal(520, TotSoldi)
 
         SetField("Paga", 1S)
