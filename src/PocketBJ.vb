@@ -689,7 +689,7 @@ Public Class PocketBJ
         'negli altri casi è uno dei giocatori, altrimenti il giocatore non esiste
         Select Case perchi
             Case 0  'Banco
-                posX = BancoX + (numcartedate * Gaporizzontale)
+                posX = BancoX + (CShort(numcartedate) * Gaporizzontale)
                 PosY = BancoY
                 Pan = pnlDealer
             Case 1  'Cliente 1

@@ -71,6 +71,7 @@ Public Class PlayTests
     <InlineData(3, 3, 6, "18", "You lose  5 !", "995")>
     <InlineData(8, 10, 3, "26-Bust", "You win  5 !", "1005")>
     <InlineData(10, 10, 2, "20", "PUSH - Nobody wins", "1000")>
+    <InlineData(2, 2, 9, "18", "You lose  5 !", "995")>
     Public Sub StandLetsTheDealerDrawTo17AndSettles(first As Integer, draws As Integer, dealerCards As Integer,
                                                    dealer As String, status As String, cash As String)
         Feed(first, first, first, first, draws)
