@@ -243,8 +243,8 @@ Public Class PocketBJ
 
     End Sub
     ''' <summary>
-    ''' Starts a new game with 1000 chips and a fresh silent shuffle. It also creates mgx and the
-    ''' fonts and brushes that card drawing needs, so it must run before any card is drawn.
+    ''' Starts a new game with 1000 chips and a fresh silent shuffle. Its first run also creates mgx
+    ''' and the fonts and brushes that card drawing needs, so it must run before any card is drawn.
     ''' </summary>
     Private Sub Main_Renamed()
         'Randomize ciò serve per togliere l'effetto ripetitivo dello Rnd
@@ -280,6 +280,9 @@ Public Class PocketBJ
         'Eseguo il bringtofront per essere sicuro che il pannello con la scritta Welcome si veda
         pnlWelcome.BringToFront()
         pnlWelcome.Visible = True
+
+        ' A new game keeps the ones made by the first.
+        If mgx IsNot Nothing Then Exit Sub
 
         'Creo l'oggetto Graph            
         mgx = Me.CreateGraphics
@@ -1140,7 +1143,9 @@ Public Class PocketBJ
     ''' </summary>
     Private Sub PulisciInsAvailable()
         On Error Resume Next
-        mgx.DrawString("Ins. Available", mFontIns, New SolidBrush(BackColor), 74, 27)
+        Dim Pennello As New SolidBrush(BackColor)
+        mgx.DrawString("Ins. Available", mFontIns, Pennello, 74, 27)
+        Pennello.Dispose()
         On Error GoTo 0
     End Sub
     Private Sub AvvisaInsAvailable()
@@ -1841,12 +1846,13 @@ Public Class PocketBJ
             reader.ReadEndElement()
             'end Element
             reader.ReadEndElement()
-            reader.Close()
 
             ColoreBackground(colore, colorescuro)
         Catch ex As Exception
             'file bacato problema sull' xml
             ColoreBackground(Color.Green, Color.DarkGreen)
+        Finally
+            reader.Close()
         End Try
 
     End Sub
