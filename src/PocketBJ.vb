@@ -92,7 +92,8 @@ Public Class PocketBJ
     Private Paga As Short
 
     'Matrice dove vengono giocate le carte
-    Dim MatGiocate(3, 10) As Byte
+    ' Up to 21 cards a hand (21 aces), after the count and before the total.
+    Dim MatGiocate(3, 22) As Byte
     Dim GiocAttuale As Byte
 
     'Per controllare le carte estratte e quelle disponibili
@@ -228,7 +229,7 @@ Public Class PocketBJ
     Private Sub InizializzaMat(ByRef matrice(,) As Byte)
         Dim row As Byte, col As Byte
         For row = 0 To 3
-            For col = 0 To 10
+            For col = 0 To 22
                 matrice(row, col) = 0
             Next col
         Next row

@@ -65,6 +65,14 @@ Public Class PlayTests
         Assert.Equal(3, Mat()(0, 0))
         Assert.Equal("PUSH - Nobody wins", f.CommentoStb.Text)
         Assert.Equal("995", f.GrandeLbl.Text)
+
+        Feed(2)
+        f.Dealcmd.PerformClick()
+        For i = 1 To 8
+            f.Hitcmd.PerformClick()
+        Next
+        Assert.Equal(10, Mat()(1, 0))
+        Assert.Equal("20", f.ClLbl.Text.Trim())
     End Sub
 
     <Theory>
