@@ -698,15 +698,15 @@ Public Class PocketBJ
                 Pan = pnlDealer
             Case 1  'Cliente 1
                 posX = Cliente1X
-                PosY = Cliente1Y + (numcartedate * Gapverticale)
+                PosY = Cliente1Y + (CShort(numcartedate) * Gapverticale)
                 Pan = pnlCl1
             Case 2  'cliente 2
                 posX = Cliente2X
-                PosY = Cliente2Y + (numcartedate * Gapverticale)
+                PosY = Cliente2Y + (CShort(numcartedate) * Gapverticale)
                 Pan = pnlCl2
             Case 3  'Cliente 3
                 posX = Cliente3X
-                PosY = Cliente3Y + (numcartedate * Gapverticale)
+                PosY = Cliente3Y + (CShort(numcartedate) * Gapverticale)
                 Pan = pnlCl3
             Case Else
                 MsgBox("il case è sbagliato")
