@@ -213,7 +213,7 @@ Public Class PocketBJ
         End If
         DisegnaFiche(5, PuntatAtt)
         InizializzaSuono()
-        Main_Renamed()
+        InizializzaPartita()
 
     End Sub
     Private Sub InizializzaSuono()
@@ -247,7 +247,7 @@ Public Class PocketBJ
     ''' Starts a new game with 1000 chips and a fresh silent shuffle. Its first run also creates mgx
     ''' and the fonts and brushes that card drawing needs, so it must run before any card is drawn.
     ''' </summary>
-    Private Sub Main_Renamed()
+    Private Sub InizializzaPartita()
         'Randomize ciò serve per togliere l'effetto ripetitivo dello Rnd
         Randomize()
         TotSoldi = 1000
@@ -661,7 +661,7 @@ Public Class PocketBJ
     End Function
     ''' <summary>
     ''' Marks all 312 slots free and refills the deck bar. The sound plays only while RumoreMescola
-    ''' is set, and Main_Renamed clears it for its start-up shuffle.
+    ''' is set, and InizializzaPartita clears it for its start-up shuffle.
     ''' </summary>
     Private Sub Mescola(ByRef vettbool() As Boolean)
 
@@ -1317,13 +1317,13 @@ Public Class PocketBJ
     End Sub
 
     ''' <summary>
-    ''' Main_Renamed runs first. The matrix and panels are then cleared, so the next Paint draws no
-    ''' cards.
+    ''' InizializzaPartita runs first. The matrix and panels are then cleared, so the next Paint
+    ''' draws no cards.
     ''' </summary>
     Private Sub NuovaPartita()
 
         'Start new game
-        Main_Renamed()
+        InizializzaPartita()
 
         'Quest'istruzione server per togliere il punto dopo le cifre del tot.
         ClLbl.Text = ""
@@ -1533,8 +1533,8 @@ Public Class PocketBJ
         'Inizializza la matrice
         InizializzaMat(MatGiocate)
 
-        ' The start-up shuffle in Main_Renamed is silent, so the shuffle sound plays on the first
-        ' deal instead.
+        ' The start-up shuffle in InizializzaPartita is silent, so the shuffle sound plays on the
+        ' first deal instead.
         If PrimoDeal Then
             PrimoDeal = False
             'Faccio partire il rumore di mescolamento
