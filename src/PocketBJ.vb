@@ -176,9 +176,9 @@ Public Class PocketBJ
     ''' Doubles the current hand's bet, takes the extra from TotSoldi and deals exactly one card.
     ''' </summary>
     Private Sub DoubleDowncmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DoubleDowncmd.Click
-        Dim Cast As Giocatore
-        'Cast serve per verificare il giocatore
-        Cast = GiocAttuale
+        Dim GiocDoppio As Giocatore
+        'GiocDoppio serve per verificare il giocatore
+        GiocDoppio = GiocAttuale
         ' The extra stake equals the current bet, so the cash check is against the bet and not
         ' twice it.
         If VettPuntate(GiocAttuale) > TotSoldi Then
@@ -193,7 +193,7 @@ Public Class PocketBJ
             ' Hitcmd_Click may already have moved on, because a bust or 21 calls
             ' ProssimoGiocatore. Standing is needed only while the same hand is active and the
             ' round has not been revealed; otherwise the round would be settled twice.
-            If Cast = GiocAttuale Then
+            If GiocDoppio = GiocAttuale Then
                 If Not PrimaScoperta Then Standcmd_Click(Standcmd, New System.EventArgs)
             End If
         End If
@@ -615,8 +615,8 @@ Public Class PocketBJ
     Private Sub DaiCarta(ByRef mazzi() As Boolean, ByRef mat(,) As Byte, ByVal Giocat As Byte)
 
         Dim codice As Byte
-        Dim TmpB As Boolean
-        TmpB = True
+        Dim Fronte As Boolean
+        Fronte = True
 
         'In base al codice estratto e trasformato in raggruppamenti di 13 (0-12)(13-25)(26-38)(39-51)...
         codice = Codifica(EstraiCarta(mazzi))
@@ -634,15 +634,15 @@ Public Class PocketBJ
 
         ' With DueCarte set, the dealer's first card is dealt face down.
         If Giocat = 0 And mat(Giocat, 0) = 1 And DueCarte Then
-            TmpB = False
+            Fronte = False
         End If
 
-        If TmpB Then
+        If Fronte Then
             'Visualizza la carta dato il numero di carta X codice del giocatore...
-            VisualizzaCarta(Giocat, codice, mat(Giocat, 0) - 1, TmpB)
+            VisualizzaCarta(Giocat, codice, mat(Giocat, 0) - 1, Fronte)
         Else
             'Visualizza che il banco non mostra nulla...
-            VisualizzaCarta(Giocat, Schiena, mat(Giocat, 0) - 1, TmpB)
+            VisualizzaCarta(Giocat, Schiena, mat(Giocat, 0) - 1, Fronte)
         End If
 
         'Aggiorna somma
@@ -722,19 +722,19 @@ Public Class PocketBJ
     ''' </summary>
     Private Sub DisegnaCarta(ByRef Pannello As Panel, ByVal numcodice As Short, ByVal PosX As Integer, ByVal PosY As Integer, ByVal Fronte As Boolean)
 
-        Dim ColoreSfondo As Brush
+        Dim ColoreScritta As Brush
         Dim ValoreX As String
 
         'Cambia il colore della scritta
         If Fronte Then
             ' Codes 1 to 26 are drawn red and 27 to 52 black.
             If numcodice <= 26 Then
-                ColoreSfondo = mBrushRed
+                ColoreScritta = mBrushRed
             Else
-                ColoreSfondo = mBrushBlack
+                ColoreScritta = mBrushBlack
             End If
         Else
-            ColoreSfondo = mBrushGold
+            ColoreScritta = mBrushGold
         End If
 
         'Cambia la scritta J Q K Conv
@@ -759,14 +759,14 @@ Public Class PocketBJ
             'Visualizza il valore
             If Len(ValoreX) <= 1 Then
                 ' One-character ranks sit 3 pixels further right than "10".
-                mgx.DrawString(ValoreX, mFont, ColoreSfondo, PosX + 19, PosY)
+                mgx.DrawString(ValoreX, mFont, ColoreScritta, PosX + 19, PosY)
             Else
-                mgx.DrawString(ValoreX, mFont, ColoreSfondo, PosX + 16, PosY)
+                mgx.DrawString(ValoreX, mFont, ColoreScritta, PosX + 16, PosY)
             End If
         Else
             'Visualizza la schiena
             mgx.FillRectangle(mBrushRoyalBlue, PosX, PosY, 32, 16)
-            mgx.DrawString("PBJ", mFont, ColoreSfondo, PosX + 3, PosY)
+            mgx.DrawString("PBJ", mFont, ColoreScritta, PosX + 3, PosY)
         End If
 
     End Sub
@@ -880,7 +880,7 @@ Public Class PocketBJ
         Dim RisBanco As Byte, diverso As Boolean
         Dim Giocatori As Byte
         Dim TotGenerale As Short
-        Dim TotBanco As Short, mgsbox As String
+        Dim TotGiocatore As Short, mgsbox As String
 
         'Matrice con i valori giusti per confrontarli poi
         For Giocatori = 0 To 3
@@ -898,16 +898,15 @@ Public Class PocketBJ
             For Giocatori = 1 To 3
                 If MatGiocate(Giocatori, 0) > 0 Then
 
-                    ' TotBanco below holds this hand's total, not the dealer's.
                     diverso = True
 
                     'Totale nella casella della somma
-                    TotBanco = CasellaSomma(MatGiocate, Giocatori)
+                    TotGiocatore = CasellaSomma(MatGiocate, Giocatori)
 
                     'verica se giocatore ha toro piu alto del Banco
-                    If TotBanco <= BJ Then
+                    If TotGiocatore <= BJ Then
                         'mette vittoria nella casella della somma
-                        Select Case TotBanco
+                        Select Case TotGiocatore
                             Case Is < RisBanco
                                 VisualizzaRis(Giocatori, -1)
                             Case Is > RisBanco
@@ -1195,13 +1194,13 @@ Public Class PocketBJ
 
         Dim cifra As Double, i, j As Short
         Dim PosX As Short
-        Dim Tmp As Label
+        Dim Lbl As Label
         Select Case dichi
-            Case 1 : Tmp = lblBet1
-            Case 2 : Tmp = lblBet2
-            Case 3 : Tmp = lblBet3
-            Case 4 : Tmp = lblBetIns
-            Case 5 : Tmp = lblBet5
+            Case 1 : Lbl = lblBet1
+            Case 2 : Lbl = lblBet2
+            Case 3 : Lbl = lblBet3
+            Case 4 : Lbl = lblBetIns
+            Case 5 : Lbl = lblBet5
             Case Else : MsgBox("err: fiche non disegnata")
                 Exit Sub
         End Select
@@ -1217,8 +1216,8 @@ Public Class PocketBJ
         For j = 1 To Len(sTmp)
             cifra = Val(Mid(sTmp, j, 1))
         Next j
-        Tmp.Text = sTmp
-        Tmp.Visible = True
+        Lbl.Text = sTmp
+        Lbl.Visible = True
     End Sub
 
     Private Sub DisegnaTot()
