@@ -412,12 +412,10 @@ Public Class PocketBJ
     ''' </summary>
     Private Function VerificaBj(ByRef matrice(,) As Byte, ByVal chi As Byte) As Boolean
 
-        Dim Tmp As Short
-
         If CasellaSomma(matrice, chi) = BJ And MatGiocate(chi, 0) = 2 And Not FirstSplit Then
             If BjSnd Then
                 On Error Resume Next
-                Tmp = sndPlaySound("suoni\bj.wav", 0)
+                sndPlaySound("suoni\bj.wav", 0)
                 On Error GoTo 0
             End If
             Paga = 1
@@ -569,8 +567,7 @@ Public Class PocketBJ
     Private Function EstraiCarta(ByRef vettorecarte() As Boolean) As Short
 
         Dim Rip As Boolean
-        Dim Indice, provv As Short
-        Dim Ris As Short
+        Dim Indice As Short
 
         Static Incremento As Short
         Dim Fine As Boolean
@@ -668,8 +665,7 @@ Public Class PocketBJ
         'Faccio partire il rumore di mescolamento solo se il RumoreMescola è True
         If RumoreMescola And ShufSnd Then
             On Error Resume Next
-            Dim Tmp As Short
-            Tmp = sndPlaySound("suoni\shuffle.wav", 0)
+            sndPlaySound("suoni\shuffle.wav", 0)
             On Error GoTo 0
         End If
 
@@ -877,10 +873,10 @@ Public Class PocketBJ
 
         Vincita = 0 'azzera vincita per non dare euro in piu ogni volta
 
-        Dim RisBanco As Byte, diverso As Boolean
+        Dim RisBanco As Byte
         Dim Giocatori As Byte
         Dim TotGenerale As Short
-        Dim TotGiocatore As Short, mgsbox As String
+        Dim TotGiocatore As Short
 
         'Matrice con i valori giusti per confrontarli poi
         For Giocatori = 0 To 3
@@ -897,8 +893,6 @@ Public Class PocketBJ
         If RisBanco <= BJ Then
             For Giocatori = 1 To 3
                 If MatGiocate(Giocatori, 0) > 0 Then
-
-                    diverso = True
 
                     'Totale nella casella della somma
                     TotGiocatore = CasellaSomma(MatGiocate, Giocatori)
@@ -974,24 +968,21 @@ Public Class PocketBJ
                 CommentoStb.Text = "You lose " & Str(Math.Abs(Vincita)) & " !"
                 If DwSnd Then
                     On Error Resume Next
-                    Dim result As Short
-                    result = sndPlaySound("suoni\bjdwin.wav", 3)
+                    sndPlaySound("suoni\bjdwin.wav", 3)
                     On Error GoTo 0
                 End If
             Case Is > 0
                 CommentoStb.Text = "You win " & Str(Vincita) & " !"
                 If PwSnd Then
                     On Error Resume Next
-                    Dim resdue As Short
-                    resdue = sndPlaySound("suoni\bjpwin.wav", 1)
+                    sndPlaySound("suoni\bjpwin.wav", 1)
                     On Error GoTo 0
                 End If
             Case 0
                 CommentoStb.Text = "PUSH - Nobody wins"
                 If PushSnd Then
                     On Error Resume Next
-                    Dim restre As Short
-                    restre = sndPlaySound("suoni\bjpush.wav", 1)
+                    sndPlaySound("suoni\bjpush.wav", 1)
                     On Error GoTo 0
                 End If
 
@@ -1095,13 +1086,13 @@ Public Class PocketBJ
     ''' </summary>
     Private Sub verificatot(ByRef Giocatore As Byte)
 
-        Dim tot As Byte, TmpSh As Short
+        Dim tot As Byte
         tot = totunico(CasellaSomma(MatGiocate, Giocatore))
 
         If tot > BJ Then
             If BustSnd Then
                 On Error Resume Next
-                TmpSh = sndPlaySound("suoni\bjbust.wav", 0)
+                sndPlaySound("suoni\bjbust.wav", 0)
                 On Error GoTo 0
             End If
             AggiornaSomma(True, Giocatore)
@@ -1112,7 +1103,7 @@ Public Class PocketBJ
 
             If Snd21 Then
                 On Error Resume Next
-                TmpSh = sndPlaySound("suoni\21.wav", 0)
+                sndPlaySound("suoni\21.wav", 0)
                 On Error GoTo 0
             End If
             AggiornaSomma(True, Giocatore)
@@ -1192,7 +1183,7 @@ Public Class PocketBJ
     Private Sub DisegnaFiche(ByVal dichi As Short, ByVal num As Short)
 
 
-        Dim cifra As Double, i, j As Short
+        Dim cifra As Double, j As Short
         Dim PosX As Short
         Dim Lbl As Label
         Select Case dichi
@@ -1221,7 +1212,7 @@ Public Class PocketBJ
     End Sub
 
     Private Sub DisegnaTot()
-        Dim cifra As Double, i, j As Short
+        Dim cifra As Double, j As Short
         Dim GPosX As Short
 
         GPosX = TrovaCoordGrandi(TotSoldi)
@@ -1539,8 +1530,7 @@ Public Class PocketBJ
             'Faccio partire il rumore di mescolamento
             If ShufSnd Then
                 On Error Resume Next
-                Dim Tmp As Short
-                Tmp = sndPlaySound("suoni\shuffle.wav", 0)
+                sndPlaySound("suoni\shuffle.wav", 0)
                 On Error GoTo 0
             End If
         End If
@@ -1572,8 +1562,7 @@ Public Class PocketBJ
                 AvvisaInsAvailable()
                 If InsSnd Then
                     On Error Resume Next
-                    Dim Tmp As Short
-                    Tmp = sndPlaySound("\suoni\bjins.wav", 0)
+                    sndPlaySound("\suoni\bjins.wav", 0)
                     On Error GoTo 0
                 End If
             End If
