@@ -393,9 +393,9 @@ Public Class PocketBJ
         If fine Then
             'Scrive a schermo la somma aggiornata
             Lbl.Text = Str(RisPiuAlto(Quel))
-            If CInt(Lbl.Text) > 21 Then
+            If CInt(Lbl.Text) > BJ Then
                 Lbl.Text = Lbl.Text & "-Bust"
-            ElseIf CInt(Lbl.Text) = 21 And MatGiocate(Quel, 0) = 2 And Quel = 1 And Not FirstSplit Then
+            ElseIf CInt(Lbl.Text) = BJ And MatGiocate(Quel, 0) = 2 And Quel = 1 And Not FirstSplit Then
                 Lbl.Text = Lbl.Text & "-BJ"
             End If
         Else
@@ -582,11 +582,10 @@ Public Class PocketBJ
         Incremento = -Incremento
         Randomize()
 
-        ' 312 equals NumCarteTot, so this gives an index from 0 to 311.
-        Indice = Int(312 * Rnd())
+        Indice = Int(NumCarteTot * Rnd())
         Do While Not (Fine = True) And Not (vettorecarte(Indice))
             Indice = Indice + Incremento
-            If Indice < 0 Or Indice > 311 Then
+            If Indice < 0 Or Indice > NumCarteTot - 1 Then
                 If Rip Then
                     Fine = True
                     Incremento = -Incremento
@@ -775,14 +774,14 @@ Public Class PocketBJ
         'scopre le carte la somma e il risultato
         MostraScoperta()
         'se almeno un giocatore ha chiesto stand il banco gioca
-        If ris1 = 3 Or ris2 = 3 Or ris3 = 3 Then
+        If ris1 = ProssimoConst.StandConst Or ris2 = ProssimoConst.StandConst Or ris3 = ProssimoConst.StandConst Then
             GiocaBanco()
         End If
 
         BancoLbl.Text = CStr(RisPiuAlto(0))
-        If CInt(BancoLbl.Text) > 21 Then
+        If CInt(BancoLbl.Text) > BJ Then
             BancoLbl.Text = BancoLbl.Text & "-Bust"
-        ElseIf CInt(BancoLbl.Text) = 21 And MatGiocate(0, 0) = 2 Then
+        ElseIf CInt(BancoLbl.Text) = BJ And MatGiocate(0, 0) = 2 Then
             BancoLbl.Text = BancoLbl.Text & "-BJ"
         End If
 
